@@ -1,0 +1,1 @@
+<%@ Application Inherits="assignment3.Global" %>
