@@ -5,7 +5,6 @@
 set -eu
 cd "$(dirname "$0")"
 dotnet build src/assignment3.vbproj
-export MONO_IOMAP=all
 fastcgi-mono-server4 /applications=/:src /socket=tcp:127.0.0.1:9000 &
 fastcgi=$!
 nginx -p . -c nginx.conf &
